@@ -14,8 +14,8 @@ Friend Class clsGenericPort
 
 
     'Raise these from children whenever the state changes
-    Friend Event DataReceived As IPort.DataReceivedEventHandler
-    Friend Event PortStateChanged As IPort.PortStateChangedEventHandler
+    Friend Event DataReceived As IPort.DataReceivedEventHandler Implements IPort.DataReceived
+    Friend Event PortStateChanged As IPort.PortStateChangedEventHandler Implements IPort.PortStateChanged
 
     'Handle changes to port
     Private prvtPortInfo As New clsPortInfo

@@ -230,6 +230,8 @@ Friend Class clsTCPClient
 		' The array holds ReceiveBufferSize + 1 bytes because VB array bounds are inclusive,
 		' and each Read asks for at most ReceiveBufferSize bytes.
 		buffer = New Byte(WinsockClient.ReceiveBufferSize) {}
+		' The end marker is the one set on this port's PortInfo.
+		If strEOM = Nothing Then strEOM = PortInfo.PortEOM
 		Do
 			Try
 				intCharReceived = streamSocket.Read(buffer, 0, WinsockClient.ReceiveBufferSize)
