@@ -24,4 +24,25 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Job2_LicenceRefusesWrongKeysAndStaysInForce()
+        Dim strMismatch As String = Convert.ToBase64String(New Byte(255) {})
+        Assert.False(IsLicenseValid("", ""))
+        Assert.False(IsLicenseValid("REQ-1234", "not a key!"))
+        Assert.False(IsLicenseValid("REQ-1234", strMismatch))
+        Assert.True(WriteKeyToRegistry("REQ-1234", strMismatch))
+        Assert.False(CheckLicense())
+
+        Dim frmMain As frmConfig = OnUi(Function() FreshMain())
+        Dim strMessage As String = AnswerMsgBox(Sub()
+                                                    Dim frmKey As frmLicense = Global.AlveVia.My.MyProject.Forms.frmLicense
+                                                    frmKey.Show()
+                                                    frmKey.txtRequestCode.Text = "REQ-1234"
+                                                    frmKey.txtLicenseKey.Text = strMismatch
+                                                    frmKey.butOK.PerformClick()
+                                                End Sub, DialogResult.OK)
+        Assert.Equal("Invalide Code.", strMessage)
+        Assert.True(OnUi(Function() frmMain.lblLicenseErr.Visible))
+    End Sub
+
 End Class

@@ -89,10 +89,22 @@ Friend Module UiHelper
         Return frmMain
     End Function
 
-    ''' <summary> The open form of the given type, or Nothing. </summary>
-    Friend Function OpenForm(Of T As Form)() As T
+    ''' <summary> Adds a port to the unsaved port list and shows it, as a port dialog does. </summary>
+    Friend Sub AddPort(ByVal intID As Integer, ByVal strName As String, ByVal enmType As clsPortInfo.enumPortType, ByVal strSettings As String)
+        Dim objPort As New clsPortInfo
+        objPort.PortID = intID
+        objPort.PortName = strName
+        objPort.PortType = enmType
+        objPort.PortSettings = strSettings
+        ReDim Preserve PortData.arrPorts(UBound(PortData.arrPorts) + 1)
+        PortData.arrPorts(UBound(PortData.arrPorts)) = objPort
+        Global.AlveVia.My.MyProject.Forms.frmConfig.FillPortGrid()
+    End Sub
+
+    ''' <summary> The shown form of the given type that fits the test, or Nothing. </summary>
+    Friend Function OpenForm(Of T As Form)(Optional ByVal fnFits As Func(Of Form, Boolean) = Nothing) As T
         For Each frmOpen As Form In Application.OpenForms
-            If TypeOf frmOpen Is T AndAlso frmOpen.Visible Then Return CType(frmOpen, T)
+            If TypeOf frmOpen Is T AndAlso frmOpen.Visible AndAlso (fnFits Is Nothing OrElse fnFits(frmOpen)) Then Return CType(frmOpen, T)
         Next
         Return Nothing
     End Function
