@@ -163,9 +163,9 @@ Public Class PortConfigTests
     <Fact>
     Public Sub FreePortAndIDRules()
         PortData = New clsFilePortSettings
-        PortData.arrPorts = {NewPort(1, clsPortInfo.enumPortType.enmSerial, "COM1,9600"), NewPort(2, clsPortInfo.enumPortType.enmSerial, "com2,9600"),
-                             NewPort(4, clsPortInfo.enumPortType.enmTCPServer, "8000"), NewPort(6, clsPortInfo.enumPortType.enmTCPServer, "8001"),
-                             NewPort(7, clsPortInfo.enumPortType.enmTCPClient, "8002"), NewPort(8, clsPortInfo.enumPortType.enmTCPClient, "Com3")}
+        PortData.arrPorts = {NewPort(1, "P1", clsPortInfo.enumPortType.enmSerial, "COM1,9600"), NewPort(2, "P2", clsPortInfo.enumPortType.enmSerial, "com2,9600"),
+                             NewPort(4, "P4", clsPortInfo.enumPortType.enmTCPServer, "8000"), NewPort(6, "P6", clsPortInfo.enumPortType.enmTCPServer, "8001"),
+                             NewPort(7, "P7", clsPortInfo.enumPortType.enmTCPClient, "8002"), NewPort(8, "P8", clsPortInfo.enumPortType.enmTCPClient, "Com3")}
         Assert.Equal(3, GetAvailableID())
         Assert.Equal(3, GetAvailableSerialPort())
         Assert.Equal(8002, GetAvailableTCPPort())
@@ -186,13 +186,5 @@ Public Class PortConfigTests
                  Assert.Equal({1L, 3L}, PortData.arrPorts.Select(Function(p) p.PortID).ToArray())
              End Sub)
     End Sub
-
-    Private Function NewPort(ByVal intID As Integer, ByVal enmType As clsPortInfo.enumPortType, ByVal strSettings As String) As clsPortInfo
-        Dim objPort As New clsPortInfo
-        objPort.PortID = intID
-        objPort.PortType = enmType
-        objPort.PortSettings = strSettings
-        Return objPort
-    End Function
 
 End Class

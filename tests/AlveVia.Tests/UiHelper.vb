@@ -89,15 +89,19 @@ Friend Module UiHelper
         Return frmMain
     End Function
 
-    ''' <summary> Adds a port to the unsaved port list and shows it, as a port dialog does. </summary>
-    Friend Sub AddPort(ByVal intID As Integer, ByVal strName As String, ByVal enmType As clsPortInfo.enumPortType, ByVal strSettings As String)
+    Friend Function NewPort(ByVal intID As Integer, ByVal strName As String, ByVal enmType As clsPortInfo.enumPortType, ByVal strSettings As String) As clsPortInfo
         Dim objPort As New clsPortInfo
         objPort.PortID = intID
         objPort.PortName = strName
         objPort.PortType = enmType
         objPort.PortSettings = strSettings
+        Return objPort
+    End Function
+
+    ''' <summary> Adds a port to the unsaved port list and shows it, as a port dialog does. </summary>
+    Friend Sub AddPort(ByVal intID As Integer, ByVal strName As String, ByVal enmType As clsPortInfo.enumPortType, ByVal strSettings As String)
         ReDim Preserve PortData.arrPorts(UBound(PortData.arrPorts) + 1)
-        PortData.arrPorts(UBound(PortData.arrPorts)) = objPort
+        PortData.arrPorts(UBound(PortData.arrPorts)) = NewPort(intID, strName, enmType, strSettings)
         Global.AlveVia.My.MyProject.Forms.frmConfig.FillPortGrid()
     End Sub
 
