@@ -10,7 +10,6 @@ Friend Module UiHelper
         Dim objReady As New ManualResetEvent(False)
         Dim threadUi As New Thread(Sub()
                                        frmPump = New Form
-                                       frmPump.CreateControl()
                                        Dim objHandle As IntPtr = frmPump.Handle
                                        objReady.Set()
                                        Application.Run()
