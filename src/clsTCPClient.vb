@@ -94,6 +94,7 @@ Friend Class clsTCPClient
 							' treated as a drop and reconnected.
 							timTestOpen.Enabled = False
 							WinsockClient.Close()
+							WinsockClient = Nothing
 							TripPortStateChanged(PortState, PortInfo.PortID)
 						Else
 							' do nothing
@@ -151,8 +152,9 @@ Friend Class clsTCPClient
 					SendData(PortInfo.PortInitData)
 				End If
 			Else
-				' Clearing the client lets the next Connect build a fresh one. timReconnect
-				' retries after 2000 ms.
+				' Closing and clearing the client lets the next Connect build a fresh one.
+				' timReconnect retries after 2000 ms.
+				WinsockClient.Close()
 				WinsockClient = Nothing
 				timReconnect.Enabled = True
 			End If
@@ -290,7 +292,7 @@ Friend Class clsTCPClient
 				' Check to see if this is a zero byte read and end if it is 
 				' that means the remote is gone
 
-				If WinsockClient.Client.Connected = False Then
+				If WinsockClient Is Nothing OrElse WinsockClient.Connected = False Then
 					Exit Do
 				Else
 
@@ -306,6 +308,11 @@ Friend Class clsTCPClient
 	End Sub
 
 	Public Sub Dispose() Implements IDisposable.Dispose
+		' The timers stop first so the close is not reconnected. Closing ends the send and
+		' receive threads.
+		timTestOpen.Enabled = False
+		timReconnect.Enabled = False
+		If Not WinsockClient Is Nothing Then WinsockClient.Close()
 		Finalize()
 		System.GC.SuppressFinalize(Me)
 	End Sub

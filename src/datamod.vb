@@ -41,11 +41,11 @@ Friend Module DataMod
 			If strApplicationPath = Nothing Then GetAppPath()
 			Dim MasterSettingsSerializer As New System.Xml.Serialization.XmlSerializer(GetType(clsMasterSettings))
 			If My.Computer.FileSystem.FileExists(strApplicationPath & "SAPRMasterSettings.xml") = False Then CreateBootstrapMasterSettings()
-			' Bootstrap errors are swallowed, so this open still fails when no file could be
+			' Bootstrap errors are passed on, so this open is not reached when no file could be
 			' created.
-			Dim MSFileStream As New System.IO.FileStream(strApplicationPath & "SAPRMasterSettings.xml", IO.FileMode.Open)
-			MasterSettings = CType(MasterSettingsSerializer.Deserialize(MSFileStream), clsMasterSettings)
-			MSFileStream.Close()
+			Using MSFileStream As New System.IO.FileStream(strApplicationPath & "SAPRMasterSettings.xml", IO.FileMode.Open)
+				MasterSettings = CType(MasterSettingsSerializer.Deserialize(MSFileStream), clsMasterSettings)
+			End Using
 		Catch ex As InvalidOperationException
 			Throw New Exception("Error Getting Master Settings")
 		End Try
@@ -56,9 +56,9 @@ Friend Module DataMod
 			If strApplicationPath = Nothing Then GetAppPath()
 			Dim PortSettingsSerializer As New System.Xml.Serialization.XmlSerializer(GetType(clsFilePortSettings))
 			If My.Computer.FileSystem.FileExists(strApplicationPath & "SAPRPortSettings.xml") = False Then CreateBootstrapPortSettings()
-			Dim PSFileStream As New System.IO.FileStream(strApplicationPath & "SAPRPortSettings.xml", IO.FileMode.Open)
-			PortData = CType(PortSettingsSerializer.Deserialize(PSFileStream), clsFilePortSettings)
-			PSFileStream.Close()
+			Using PSFileStream As New System.IO.FileStream(strApplicationPath & "SAPRPortSettings.xml", IO.FileMode.Open)
+				PortData = CType(PortSettingsSerializer.Deserialize(PSFileStream), clsFilePortSettings)
+			End Using
 		Catch ex As InvalidOperationException
 			Throw New Exception("Error Getting Port Settings")
 
@@ -66,11 +66,13 @@ Friend Module DataMod
 	End Sub
 
 	Friend Sub ReadFileData()
-		' Master settings load before port settings. A failure in the first skips the second.
+		' Master settings load before port settings. A failure in the first skips the second,
+		' and the error is shown.
 		Try
 			GetMasterSettings()
 			GetPortSettings()
 		Catch ex As Exception
+			MsgBox(ex.Message)
 		End Try
 	End Sub
 
@@ -207,9 +209,9 @@ Friend Module DataMod
 
 			Dim PSSerializer As New System.Xml.Serialization.XmlSerializer(GetType(clsFilePortSettings))
 			' StreamWriter overwrites the existing file.
-			Dim PSWriter As New System.IO.StreamWriter(strApplicationPath & "SAPRPortSettings.xml")
-			PSSerializer.Serialize(PSWriter, PortData)
-			PSWriter.Close()
+			Using PSWriter As New System.IO.StreamWriter(strApplicationPath & "SAPRPortSettings.xml")
+				PSSerializer.Serialize(PSWriter, PortSettingsToStore)
+			End Using
 
 		Catch ex As InvalidOperationException
 			Throw New Exception("Check class cItem, all derrived classes must be listed with the [ XmlInclude(GetType(derrivedClass)) ] attribute!")
@@ -220,9 +222,9 @@ Friend Module DataMod
 		Try
 
 			Dim PSSerializer As New System.Xml.Serialization.XmlSerializer(GetType(clsMasterSettings))
-			Dim PSWriter As New System.IO.StreamWriter(strApplicationPath & "SAPRMasterSettings.xml")
-			PSSerializer.Serialize(PSWriter, MasterSettings)
-			PSWriter.Close()
+			Using PSWriter As New System.IO.StreamWriter(strApplicationPath & "SAPRMasterSettings.xml")
+				PSSerializer.Serialize(PSWriter, MasterSettings)
+			End Using
 
 		Catch ex As InvalidOperationException
 			Throw New Exception("Check class cItem, all derrived classes must be listed with the [ XmlInclude(GetType(derrivedClass)) ] attribute!")
@@ -250,7 +252,7 @@ Friend Module DataMod
 				StoreMasterSettings()
 			End If
 		Catch ex As Exception
-
+			Throw
 		End Try
 	End Sub
 
@@ -279,7 +281,7 @@ Friend Module DataMod
 				StorePortSettings(PortData)
 			End If
 		Catch ex As Exception
-
+			Throw
 		End Try
 	End Sub
 

@@ -442,8 +442,8 @@ Public Class frmConfig
     End Sub
 
     ''' <summary>
-    ''' Each status maps to Start or Stop. Any failure is swallowed, and the next state tick shows
-    ''' the result.
+    ''' Each status maps to Start, Continue or Stop. Any failure is swallowed, and the next state
+    ''' tick shows the result.
     ''' </summary>
     Private Sub butStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butStart.Click
         Try
@@ -452,7 +452,7 @@ Public Class frmConfig
                 Case ServiceProcess.ServiceControllerStatus.ContinuePending
                     SAService.Start()
                 Case ServiceProcess.ServiceControllerStatus.Paused
-                    SAService.Start()
+                    SAService.Continue()
                 Case ServiceProcess.ServiceControllerStatus.PausePending
                     SAService.Start()
                 Case ServiceProcess.ServiceControllerStatus.Running
@@ -699,8 +699,10 @@ Public Class frmConfig
         'port not asssigned to the object
         Try
             ' The open is retried once per second while PortOpen reads False; the timer is not
-            ' stopped here.
+            ' stopped here. The handlers are removed before they are added, so each is attached once.
             If ControlConn.PortOpen = False Then
+                RemoveHandler ControlConn.DataReceived, AddressOf DataReceivedHandler
+                RemoveHandler ControlConn.PortStateChanged, AddressOf PortStateChangedHandler
                 AddHandler ControlConn.DataReceived, AddressOf DataReceivedHandler
                 AddHandler ControlConn.PortStateChanged, AddressOf PortStateChangedHandler
                 ControlConn.PortOpen = True

@@ -155,8 +155,8 @@ Public Class frmGPIOConfig
         Dim objNewPort As clsPortInfo
         Dim objPort As clsPortInfo
         Try
-            ' Non-numeric text makes CInt throw; the empty Catch then ends the click with no
-            ' message and the form stays open.
+            ' Non-numeric text makes CInt throw; the Catch then shows its message and the form
+            ' stays open.
             If CInt(txtmID.Text) < 1 Then
                 MsgBox("Invalid ID.")
                 Exit Sub
@@ -168,12 +168,12 @@ Public Class frmGPIOConfig
 
             ' True edits the existing port with this ID, False adds a new one.
             If boolEdit = True Then
-                ' When the ID is not in the list, nothing is changed or shown and the form stays
-                ' open.
+                ' When the ID is not in the list, nothing is changed, a message is shown and the
+                ' form stays open. The port edited is the one the form was opened with.
                 If DoesIDExist(CInt(txtmID.Text)) = True Then
                     For Each objPort In PortData.arrPorts
 
-                        If objPort.PortID = CInt(txtmID.Text) Then
+                        If objPort.PortID = intID Then
 
                             boolPort = True
                             With objPort
@@ -204,6 +204,8 @@ Public Class frmGPIOConfig
                         frmConfig.boolPortSettingsChanged = True
                         Me.Close()
                     End If
+                Else
+                    MsgBox("Port ID to Edit Not Found.")
                 End If
 
             Else
@@ -238,7 +240,7 @@ Public Class frmGPIOConfig
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     ''' <summary> Get/Set Description</summary>

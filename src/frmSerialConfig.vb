@@ -217,8 +217,8 @@ Public Class frmSerialConfig
         Try
 
 
-            ' CInt rejects non-numeric text by throwing, and the exception is caught below, so the
-            ' dialog then stays open with no message.
+            ' CInt rejects non-numeric text by throwing, and the exception is caught below, where
+            ' its message is shown and the dialog stays open.
             If CInt(txtmID.Text) < 1 Then
                 MsgBox("Invalid ID.")
                 Exit Sub
@@ -232,10 +232,10 @@ Public Class frmSerialConfig
             If boolEdit Then
                 If DoesIDExist(CInt(txtmID.Text)) Then
 
-                    ' Only the first port with a matching ID is updated, because IDs are expected
-                    ' to be unique.
+                    ' Only the first port with the ID the dialog was opened with is updated,
+                    ' because IDs are expected to be unique.
                     For Each clsTemp In PortData.arrPorts
-                        If clsTemp.PortID = CInt(txtmID.Text) Then
+                        If clsTemp.PortID = intID Then
                             tmpboolChanged = True
                             With clsTemp
                                 .PortType = clsPortInfo.enumPortType.enmSerial
@@ -260,6 +260,8 @@ Public Class frmSerialConfig
                         Me.Close()
 
                     End If
+                Else
+                    MsgBox("Port ID to Edit Not Found.")
                 End If
 
             Else
@@ -293,7 +295,7 @@ Public Class frmSerialConfig
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Public Property strDescription() As String Implements interFormPort.strDescription

@@ -53,8 +53,8 @@ Public Class frmSourceSelect
                 ' Selected IDs are joined with underscores in list order. Rows 0 and 5 give "0_5",
                 ' sent as "ActivateRoute 12 0_5" plus CRLF when the destination ID is 12.
                 For Each newSrcItem In SourceListView.SelectedItems
-                    ' Text that is not a number throws here, and the catch below then sends
-                    ' nothing at all.
+                    ' Text that is not a number throws here, and the catch below then shows the
+                    ' error and sends nothing at all.
                     routeID = CLng(newSrcItem.Text)
 
                     If Not firstItem Then
@@ -78,6 +78,7 @@ Public Class frmSourceSelect
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class

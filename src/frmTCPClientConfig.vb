@@ -119,8 +119,8 @@ Public Class frmTCPClientConfig
     Private Sub butApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butApply.Click
         Try
 
-            ' A blank or non-numeric ID makes CInt throw, and the Catch at the end quietly ends
-            ' the click with no message.
+            ' A blank or non-numeric ID makes CInt throw, and the Catch at the end shows its
+            ' message.
             If CInt(txtmID.Text) < 1 Then
                 MsgBox("Invalid ID.")
                 Exit Sub
@@ -136,15 +136,16 @@ Public Class frmTCPClientConfig
                 'No need to go through checks below, DoesIDExist() will always return True when editing since
                 'we started with the number
                 If Not DoesIDExist(txtmID.Text) Then
+                    MsgBox("Port ID to Edit Not Found.")
                     Exit Sub
                 End If
 
                 Dim boolPortFound As Boolean
                 Dim Port As clsPortInfo
-                ' The port is matched by ID, and the ID is not changed. Only the first match is
-                ' updated.
+                ' The port is matched by the ID the dialog was opened with, and the ID is not
+                ' changed. Only the first match is updated.
                 For Each Port In PortData.arrPorts
-                    If Port.PortID = CInt(txtmID.Text) Then
+                    If Port.PortID = intID Then
                         boolPortFound = True
                         With Port
                             .PortType = clsPortInfo.enumPortType.enmTCPClient
@@ -203,7 +204,7 @@ Public Class frmTCPClientConfig
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 

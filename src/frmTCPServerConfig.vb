@@ -124,10 +124,10 @@ Public Class frmTCPServerConfig
                 If boolEdit Then
                     'Editing
                     If DoesIDExist(CInt(txtmID.Text)) Then
-                        ' The entry to edit is matched by the ID currently in the box, and PortID
+                        ' The entry to edit is matched by the ID it was opened with, and PortID
                         ' itself is never reassigned here.
                         For Each clsPort In PortData.arrPorts
-                            If clsPort.PortID = CInt(txtmID.Text) Then
+                            If clsPort.PortID = intID Then
                                 boolFound = True
                                 With clsPort
                                     .PortType = clsPortInfo.enumPortType.enmTCPServer
@@ -151,6 +151,8 @@ Public Class frmTCPServerConfig
                         Else
                             MsgBox("Port ID to Edit Not Found.")
                         End If
+                    Else
+                        MsgBox("Port ID to Edit Not Found.")
                     End If
                 Else
                     'Adding
@@ -183,7 +185,7 @@ Public Class frmTCPServerConfig
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 

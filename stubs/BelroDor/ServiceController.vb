@@ -1,6 +1,6 @@
 ' Stand-in for the Windows service manager's ServiceController, which Mono does not implement on
 ' Linux. Start runs this same BelroDor.exe (the service stand-in) under mono as a child process,
-' Stop ends that process, and Status is Running while it lives.
+' Stop ends that process, Continue has nothing to resume, and Status is Running while it lives.
 Namespace Global.System.ServiceProcess
 
     Public Enum ServiceControllerStatus
@@ -33,6 +33,10 @@ Namespace Global.System.ServiceProcess
             Dim objStart As New ProcessStartInfo("mono", """" & GetType(ServiceController).Assembly.Location & """")
             objStart.UseShellExecute = False
             prvtProcess = Process.Start(objStart)
+        End Sub
+
+        ' The child process is never paused, so there is nothing to resume.
+        Public Sub [Continue]()
         End Sub
 
         Public Sub [Stop]()

@@ -9,18 +9,22 @@ Public Class ControlConnectionTests
         objListener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         objListener.Start()
         Try
-            Dim dteEnd As Date = Now.AddSeconds(20)
-            Do Until objListener.Pending
-                Assert.True(Now < dteEnd, "no control connection")
-                Thread.Sleep(100)
-            Loop
-            Dim objClient As TcpClient = objListener.AcceptTcpClient()
-            objClient.NoDelay = True
-            objClient.GetStream.ReadTimeout = 10000
-            Return objClient
+            Return AcceptFrom(objListener)
         Finally
             objListener.Stop()
         End Try
+    End Function
+
+    Private Function AcceptFrom(ByVal objListener As TcpListener) As TcpClient
+        Dim dteEnd As Date = Now.AddSeconds(20)
+        Do Until objListener.Pending
+            Assert.True(Now < dteEnd, "no control connection")
+            Thread.Sleep(100)
+        Loop
+        Dim objClient As TcpClient = objListener.AcceptTcpClient()
+        objClient.NoDelay = True
+        objClient.GetStream.ReadTimeout = 10000
+        Return objClient
     End Function
 
     ' Reads polls until a line starting with the text arrives.
@@ -57,7 +61,12 @@ Public Class ControlConnectionTests
     Public Sub Job13_PortStatesAndRoutesShowFromReplies()
         Dim frmMain As frmConfig = OnUi(Function() FreshMain())
         OnUi(Sub() AddPort(2, "Mic", clsPortInfo.enumPortType.enmTCPClient, "127.0.0.1,9000"))
+        ' the service is unreachable for a few init ticks first
+        Thread.Sleep(2500)
         Using objClient As TcpClient = AcceptControl()
+            Dim objConn As Object = GetType(frmConfig).GetProperty("ControlConn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmMain)
+            Dim objHandlers As [Delegate] = GetType(clsGenericPort).GetField("DataReceivedEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(objConn)
+            Assert.Equal(1, objHandlers.GetInvocationList().Length)
             Dim objReader As New StreamReader(objClient.GetStream, Text.Encoding.ASCII)
             ReadUntil(objReader, "RouteStat")
             ReadUntil(objReader, "PortState")
@@ -98,6 +107,46 @@ Public Class ControlConnectionTests
                  End Sub)
             Assert.Equal("ActivateRoute 1 2_3", ReadUntil(objReader, "ActivateRoute"))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TCPClientPortReopensFollowsNewSettingsAndDisposes()
+        Dim objFirst As New TcpListener(IPAddress.Loopback, 0)
+        Dim objSecond As New TcpListener(IPAddress.Loopback, 0)
+        ' the init data "Hi" reaches the server once the port has set up its connection
+        Dim fnAccept As Func(Of TcpListener, TcpClient) = Function(objListener)
+                                                              Dim objAccepted As TcpClient = AcceptFrom(objListener)
+                                                              Assert.Equal(2, objAccepted.GetStream.Read(New Byte(9) {}, 0, 10))
+                                                              Return objAccepted
+                                                          End Function
+        objFirst.Start()
+        objSecond.Start()
+        Try
+            Dim objPort As New clsTCPClient
+            objPort.PortInfo.PortSettings = "127.0.0.1," & CType(objFirst.LocalEndpoint, IPEndPoint).Port
+            objPort.PortInfo.PortInitData = "Hi"
+            objPort.PortOpen = True
+            Dim objServer As TcpClient = fnAccept(objFirst)
+            ' closed on purpose while the receive thread reads, then opened again
+            objPort.PortOpen = False
+            Assert.Equal(0, objServer.GetStream.Read(New Byte(9) {}, 0, 10))
+            objPort.PortOpen = True
+            objServer = fnAccept(objFirst)
+            ' new settings while connected move the port to the new server
+            Dim objInfo As New clsPortInfo
+            objInfo.PortSettings = "127.0.0.1," & CType(objSecond.LocalEndpoint, IPEndPoint).Port
+            objInfo.PortInitData = "Hi"
+            objPort.PortInfo = objInfo
+            objServer = fnAccept(objSecond)
+            ' disposing closes the socket and stops reconnecting
+            objPort.Dispose()
+            Assert.Equal(0, objServer.GetStream.Read(New Byte(9) {}, 0, 10))
+            Thread.Sleep(2500)
+            Assert.False(objFirst.Pending Or objSecond.Pending)
+        Finally
+            objFirst.Stop()
+            objSecond.Stop()
+        End Try
     End Sub
 
 End Class

@@ -47,6 +47,16 @@ Public Class PortConfigTests
                  Assert.Equal("Relays B", PortData.arrPorts(1).PortName)
                  Assert.Equal("127.0.0.1,93,GPI,3,F", PortData.arrPorts(1).PortSettings)
                  Assert.Equal("Relays B", frmMain.portListView.Items(1).SubItems(1).Text)
+
+                 ' an ID typed over another port's ID still edits the opened port
+                 frmMain.portListView.Items(0).Selected = True
+                 RaiseOn(frmMain.portListView, "OnDoubleClick", EventArgs.Empty)
+                 Dim frmServer As frmTCPServerConfig = OpenForm(Of frmTCPServerConfig)()
+                 frmServer.txtmID.Text = "5"
+                 frmServer.txtName.Text = "Main"
+                 frmServer.butApply.PerformClick()
+                 Assert.Equal({"Main", "Relays B"}, PortData.arrPorts.Select(Function(p) p.PortName).ToArray())
+                 Assert.Equal({1L, 5L}, PortData.arrPorts.Select(Function(p) p.PortID).ToArray())
              End Sub)
     End Sub
 
@@ -134,8 +144,8 @@ Public Class PortConfigTests
     <InlineData("pictGPIOPort")>
     Public Sub DialogsRefuseBadIDAndEmptyNameAndUsedID(ByVal strPicture As String)
         Dim frmPort As Form = OnUi(Function() OpenDialog(FreshMain(), strPicture))
-        Dim arrCases(,) As String = {{"0", "X", "Invalid ID."}, {"5", "  ", "Please enter a name for the port."}, {"1", "X", "Port ID already exists.  Please select a new ID."}}
-        For intCase As Integer = 0 To 2
+        Dim arrCases(,) As String = {{"0", "X", "Invalid ID."}, {"5", "  ", "Please enter a name for the port."}, {"1", "X", "Port ID already exists.  Please select a new ID."}, {"x", "X", "Conversion from string ""x"" to type 'Integer' is not valid."}}
+        For intCase As Integer = 0 To 3
             Dim intIndex As Integer = intCase
             Assert.Equal(arrCases(intIndex, 2), AnswerMsgBox(Sub()
                                                                  frmPort.Controls("txtmID").Text = arrCases(intIndex, 0)

@@ -45,4 +45,17 @@ Public Class StartTests
         Assert.True(OnUi(Function() frmMain.lblLicenseErr.Visible))
     End Sub
 
+    <Fact>
+    Public Sub SettingsFilesStoreThePassedPortsAndReportABadFile()
+        DataMod.strApplicationPath = NewDataFolder()
+        Dim objPorts As New clsFilePortSettings
+        objPorts.arrPorts = {NewPort(7, "Deck", clsPortInfo.enumPortType.enmTCPClient, "127.0.0.1,9001")}
+        StorePortSettings(objPorts)
+        OnUi(Sub() ReadFileData())
+        Assert.Equal("Deck", PortData.arrPorts.Single().PortName)
+
+        File.WriteAllText(DataMod.strApplicationPath & "SAPRMasterSettings.xml", "<clsMasterSettings>")
+        Assert.Equal("Error Getting Master Settings", AnswerMsgBox(Sub() ReadFileData(), DialogResult.OK))
+    End Sub
+
 End Class
