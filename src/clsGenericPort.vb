@@ -1,8 +1,6 @@
 Option Explicit On
 Option Strict On
 
-Imports DataMod
-
 ''' <summary>
 ''' Base for port drivers. Children override PortOpen, SendData, PortState and PortInfoChanged, and
 ''' report through the Trip subs.

@@ -3,8 +3,8 @@ Public Class frmConfig
     Private WithEvents ControlConn As clsTCPClient
     Private boolConnected As Boolean
     Friend Delegate Sub ToDisplayData(ByVal strData As String)
-    Private prvtboolMasterSettingsChanged
-    Private prvtboolPortSettingsChanged
+    Private prvtboolMasterSettingsChanged As Boolean
+    Private prvtboolPortSettingsChanged As Boolean
     ''' <summary>
     ''' This starts True so change events raised while the form is built and first filled do not
     ''' flag master settings. FillMasterSettings clears it.
@@ -40,9 +40,9 @@ Public Class frmConfig
 
     Private Sub frmConfig_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Try
-            ' Key value 46 is the Delete key. KeyPreview lets the form see it before the focused
-            ' control. Only the first selected port is removed.
-            If e.KeyValue = 46 Then
+            ' KeyPreview lets the form see the Delete key before the focused control. Only the
+            ' first selected port is removed.
+            If e.KeyCode = Keys.Delete Then
                 If portListView.SelectedItems.Count > 0 Then
                     DeletePortItem(portListView.SelectedItems.Item(0))
                 End If
@@ -157,7 +157,6 @@ Public Class frmConfig
 
     Private Sub PictTrash_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictTrash.DragDrop
         Dim Item As ListViewItem
-        Dim strPort As String = Nothing
         Try
             ' A dragged object is stored under its full type name, which is what
             ' portListView_ItemDrag produces.
@@ -545,13 +544,6 @@ Public Class frmConfig
         DoDragDrop(e.Item, DragDropEffects.Copy Or DragDropEffects.Move)
     End Sub
 
-    Private Sub TabBase_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabBase.SelectedIndexChanged
-        If TabBase.SelectedIndex > 0 Then
-        Else
-        End If
-        Dim idx As Integer = TabBase.SelectedIndex
-    End Sub
-
 #Region "Control Connection Port"
     Friend Sub PortStateChangedHandler(ByVal strState As String, ByVal lngID As Long)
         Try
@@ -596,9 +588,8 @@ Public Class frmConfig
         Dim tmpItem As ListViewItem
         Dim tmpSubItem As ListViewItem
         Dim lngIndex As Long
-        Dim strPollID As String
         Dim strPollName As String
-        Dim intSourceIDS() As String
+        Dim strSourceIDs() As String
         Dim strRouteName As String
         Dim intIndex As Integer
 
@@ -659,11 +650,11 @@ Public Class frmConfig
                                     ' example, "3_5" with ports 3 "Mic" and 5 "Deck" gives
                                     ' "Mic_Deck". IDs with no row in the port list are skipped,
                                     ' and if the first one is missing the result starts with "_".
-                                    intSourceIDS = Split(strOutput(2), "_")    ' ids in sourceid_destid sring
+                                    strSourceIDs = Split(strOutput(2), "_")    ' ids in sourceid_destid sring
                                     strRouteName = Nothing
-                                    For intIndex = 0 To intSourceIDS.GetUpperBound(0)
+                                    For intIndex = 0 To strSourceIDs.GetUpperBound(0)
                                         For Each tmpSubItem In portListView.Items
-                                            If tmpSubItem.Text = intSourceIDS(intIndex) Then
+                                            If tmpSubItem.Text = strSourceIDs(intIndex) Then
                                                 ' copy from main list port grid
                                                 If intIndex = 0 Then    ' first one
                                                     strRouteName = tmpSubItem.SubItems(1).Text   ' get name of port
