@@ -7,9 +7,9 @@ Friend Module DataMod
 
 	Private Sub GetAppPath()
 		Try
-			Dim dirKeepUp As New System.IO.DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & System.IO.Path.DirectorySeparatorChar & "BelroDor")
-			If dirKeepUp.Exists = False Then dirKeepUp.Create()
-			strApplicationPath = dirKeepUp.ToString
+			Dim dirAppData As New System.IO.DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & System.IO.Path.DirectorySeparatorChar & "BelroDor")
+			If dirAppData.Exists = False Then dirAppData.Create()
+			strApplicationPath = dirAppData.ToString
 			' A trailing separator is required because file names are appended directly to
 			' this path.
 			If strApplicationPath.EndsWith(System.IO.Path.DirectorySeparatorChar) = False Then strApplicationPath = strApplicationPath & System.IO.Path.DirectorySeparatorChar
@@ -150,17 +150,17 @@ Friend Module DataMod
 
 	Friend Function GetAvailableID() As Integer
 		Dim boolIDExists As Boolean
-		Dim intNextPort As Integer
+		Dim intNextID As Integer
 		Dim tmpPort As clsPortInfo
 		Try
 			' This returns the smallest positive ID not in use, e.g. 3 for IDs 1, 2 and 4. It
 			' returns 999 on error, including when PortData is not loaded.
-			intNextPort = 1
+			intNextID = 1
 
 			Do
 				boolIDExists = False
 				For Each tmpPort In PortData.arrPorts
-					If tmpPort.PortID = intNextPort Then
+					If tmpPort.PortID = intNextID Then
 						boolIDExists = True
 						Exit For
 					End If
@@ -169,10 +169,10 @@ Friend Module DataMod
 				If boolIDExists = False Then
 					Exit Do
 				End If
-				intNextPort = intNextPort + 1
+				intNextID = intNextID + 1
 			Loop
 			tmpPort = Nothing
-			Return intNextPort
+			Return intNextID
 
 
 		Catch ex As Exception
@@ -221,9 +221,9 @@ Friend Module DataMod
 	Friend Sub StoreMasterSettings()
 		Try
 
-			Dim PSSerializer As New System.Xml.Serialization.XmlSerializer(GetType(clsMasterSettings))
-			Using PSWriter As New System.IO.StreamWriter(strApplicationPath & "SAPRMasterSettings.xml")
-				PSSerializer.Serialize(PSWriter, MasterSettings)
+			Dim MSSerializer As New System.Xml.Serialization.XmlSerializer(GetType(clsMasterSettings))
+			Using MSWriter As New System.IO.StreamWriter(strApplicationPath & "SAPRMasterSettings.xml")
+				MSSerializer.Serialize(MSWriter, MasterSettings)
 			End Using
 
 		Catch ex As InvalidOperationException

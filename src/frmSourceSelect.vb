@@ -43,8 +43,8 @@ Public Class frmSourceSelect
         Try
             Dim newListItem As ListViewItem
             Dim newSrcItem As ListViewItem
-            Dim srcID As Long
-            Dim routeID As Long
+            Dim destID As Long
+            Dim sourceID As Long
             Dim firstItem As Boolean
             Dim sourceList As String = Nothing
             If SourceListView.SelectedItems.Count > 0 Then
@@ -55,13 +55,13 @@ Public Class frmSourceSelect
                 For Each newSrcItem In SourceListView.SelectedItems
                     ' Text that is not a number throws here, and the catch below then shows the
                     ' error and sends nothing at all.
-                    routeID = CLng(newSrcItem.Text)
+                    sourceID = CLng(newSrcItem.Text)
 
                     If Not firstItem Then
-                        sourceList = CType(routeID, String)
-                        firstItem = 1
+                        sourceList = CStr(sourceID)
+                        firstItem = True
                     Else
-                        sourceList = sourceList & "_" & CType(routeID, String)
+                        sourceList = sourceList & "_" & sourceID
                     End If
                 Next
 
@@ -70,9 +70,9 @@ Public Class frmSourceSelect
                     For Each newListItem In frmConfig.RouteListView.SelectedItems
                         ' Column 3 of each selected destination row supplies the first ID in the
                         ' command. Rows where it is zero or less are skipped and get no command.
-                        srcID = CLng(newListItem.SubItems(3).Text)
-                        If srcID > 0 Then _
-                            frmConfig.SendControlData("ActivateRoute " & CType(srcID, String) & " " & sourceList & vbCrLf)
+                        destID = CLng(newListItem.SubItems(3).Text)
+                        If destID > 0 Then _
+                            frmConfig.SendControlData("ActivateRoute " & destID & " " & sourceList & vbCrLf)
 
                     Next
                 End If
