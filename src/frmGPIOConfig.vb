@@ -117,7 +117,7 @@ Public Class frmGPIOConfig
 
 		' The TCP port box is hidden and disabled, so this value always goes into the saved
 		' settings.
-		txtTCPPort.Text = CStr(93)
+		txtTCPPort.Text = "93"
 		txtClientAddress.Text = "127.0.0.1"
         txtmID.Text = GetAvailableID()
         cmbGPIOPort.Items.Clear()
@@ -209,7 +209,7 @@ Public Class frmGPIOConfig
                 End If
 
             Else
-                If DoesIDExist((CInt(txtmID.Text))) = True Then
+                If DoesIDExist(CInt(txtmID.Text)) = True Then
                     MsgBox("Port ID already exists.  Please select a new ID.")
                     Exit Sub
                 Else

@@ -20,11 +20,7 @@ Public Class frmTCPServerConfig
     ''' replaced by these suggestions.
     ''' </summary>
     Private Sub frmTCPServerConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim intTCPPort As Integer
-
-        intTCPPort = GetAvailableTCPPort()
-
-        txtTCPPort.Text = CStr(intTCPPort)
+        txtTCPPort.Text = CStr(GetAvailableTCPPort())
         ' The suggested ID is only a default; Apply still rejects an ID below 1 and, when adding,
         ' one that already exists.
         txtmID.Text = CStr(GetAvailableID())
